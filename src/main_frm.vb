@@ -32,7 +32,7 @@ Public Class Main_Frm
     Dim mmessage As String                                          ' message
     Dim caption As String                                           ' caption
     Dim messageVerifUpdt As String                                  ' message no update
-    ReadOnly updtOnlineFile As String = "https://www.software.example/2x24/sft/updt/updt_bakup.html"       ' Verify update
+    ReadOnly updtOnlineFile As String = My.Settings.updtOnlineFile       ' Verify update
     ReadOnly WebPageUpdate As String = "https://www.software.example/?page_id=281"                         ' Actual app site
     ''' <summary>
     ''' Compared as text with the whole body of updtOnlineFile.
