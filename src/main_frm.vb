@@ -93,7 +93,7 @@ Public Class Main_Frm
                 Dim files As FileInfo() = dir.GetFiles()
                 CSV_Cbx.Items.Clear() ' CleanCSV_Cbx
                 For Each csvFile As FileInfo In files ' Servral File in dir
-                    CSV_Cbx.Items.Add(csvFile)
+                    CSV_Cbx.Items.Add(csvFile.Name)
                 Next
                 Select Case stepValue ' Select action
                     Case 0
