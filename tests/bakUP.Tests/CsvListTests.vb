@@ -1,13 +1,4 @@
 Public Class CsvListTests
-    Private Shared Function Folder(name As String) As String
-        Directory.CreateDirectory(Dir + name)
-        Return Dir + name
-    End Function
-
-    Private Shared Function Line(source As String) As String
-        Return source + "#" + Dir + "bak#none#none#none#none#none#none"
-    End Function
-
     <Fact>
     Public Sub StartOpensTheFirstListWithDiskTimesAndTheComboSwitchesLists()
         Clean()
@@ -69,24 +60,24 @@ Public Class CsvListTests
     <Fact>
     Public Sub DeleteDirectoryRemovesTheSelectedRowAndSavesTheRestSortedBySource()
         Clean()
-        WriteCsv("Home.csv", Line(Dir + "c"), Line(Dir + "a"), Line(Dir + "b"))
+        WriteCsv("Home.csv", Line(Work + "c"), Line(Work + "a"), Line(Work + "b"))
         Using d As New Dialogs("OK", "Yes"), f = Open()
             f.Del_Directory_Btn.PerformClick()
             Dim row = List(f).Items(1)
             row.Selected = True
             row.Focused = True
             f.Del_Directory_Btn.PerformClick()
-            Assert.Equal({"Select Directory first!", "Are you sure that you would like to delete directory ?" + vbNewLine + "[ " + Dir + "b ]"}, d.Seen)
-            Assert.Equal({Dir + "a", Dir + "c"}, Rows(f))
-            Assert.Equal({Dir + "a", Dir + "c"}, File.ReadAllLines(Dir + "csvV2/Home.csv").Select(Function(l) l.Split("#"c)(0)))
-            Assert.Contains("Delete directory -- " + Dir + "b", ReadFile("bakUP.log"))
+            Assert.Equal({"Select Directory first!", "Are you sure that you would like to delete directory ?" + vbNewLine + "[ " + Work + "b ]"}, d.Seen)
+            Assert.Equal({Work + "a", Work + "c"}, Rows(f))
+            Assert.Equal({Work + "a", Work + "c"}, File.ReadAllLines(Dir + "csvV2/Home.csv").Select(Function(l) l.Split("#"c)(0)))
+            Assert.Contains("Delete directory -- " + Work + "b", ReadFile("bakUP.log"))
         End Using
     End Sub
 
     <Fact>
     Public Sub CheckAllAndUncheckAll()
         Clean()
-        WriteCsv("Home.csv", Line(Dir + "a"), Line(Dir + "b"))
+        WriteCsv("Home.csv", Line(Work + "a"), Line(Work + "b"))
         Using d As New Dialogs(), f = Open()
             Raise(f.CheckAll_Btn, "OnClick")
             Assert.All(List(f).Items.Cast(Of ListViewItem)(), Sub(i) Assert.True(i.Checked))
@@ -98,7 +89,7 @@ Public Class CsvListTests
     <Fact>
     Public Sub ResizingTheWindowResizesTheList()
         Clean()
-        WriteCsv("Home.csv", Line(Dir + "a"))
+        WriteCsv("Home.csv", Line(Work + "a"))
         Using d As New Dialogs(), f = Open()
             f.Size = New Size(900, 600)
             Assert.Equal(New Rectangle(0, 20, 900, 478), List(f).Bounds)
@@ -108,7 +99,7 @@ Public Class CsvListTests
     <Fact>
     Public Sub ALineWithFewerThanEightFieldsAbandonsTheLoad()
         Clean()
-        WriteCsv("Home.csv", Dir + "a#" + Dir + "bak#none")
+        WriteCsv("Home.csv", Work + "a#" + Work + "bak#none")
         Using d As New Dialogs(), f = Open()
             Assert.Null(List(f))
             Assert.Contains("Error section [ Load_Lst ]", ReadFile("errorFile.log"))

@@ -11,6 +11,8 @@ Imports System.Reflection
 Friend Module Ui
     ''' <summary>The program's folder for the tests, set into Dir_d: the test assembly's.</summary>
     Public ReadOnly Dir As String = AppDomain.CurrentDomain.BaseDirectory
+    ''' <summary>Where the tests make the folders to back up.</summary>
+    Public ReadOnly Work As String = Dir + "work/"
     Public ReadOnly Settings As bakUP.My.MySettings = bakUP.My.MySettings.Default
     Public Version As String = "15"
     Public ReadOnly UpdateUrl As String = StartServer()
@@ -36,9 +38,11 @@ Friend Module Ui
         Return url + "updt_bakup.html"
     End Function
 
-    ''' <summary>Removes the lists and logs an earlier test left beside the program.</summary>
+    ''' <summary>Removes the lists, folders and logs an earlier test left beside the program.</summary>
     Public Sub Clean()
-        If Directory.Exists(Dir + "csvV2") Then Directory.Delete(Dir + "csvV2", True)
+        For Each place In {Dir + "csvV2", Work}
+            If Directory.Exists(place) Then Directory.Delete(place, True)
+        Next
         For Each name In {"bakUP.log", "errorFile.log", "startcmd.bat"}
             File.Delete(Dir + name)
         Next
@@ -51,6 +55,16 @@ Friend Module Ui
 
     Public Function ReadFile(name As String) As String
         Return If(File.Exists(Dir + name), File.ReadAllText(Dir + name), "")
+    End Function
+
+    Public Function Folder(name As String) As String
+        Directory.CreateDirectory(Work + name)
+        Return Work + name
+    End Function
+
+    ''' <summary>A CSV line that backs source up to the folder bak, in format.</summary>
+    Public Function Line(source As String, Optional format As String = "none") As String
+        Return source + "#" + Work + "bak#none#none#none#none#none#" + format
     End Function
 
     ''' <summary>Shows a new Main_Frm, whose Load runs the update check against url.</summary>
