@@ -28,7 +28,7 @@ Public Class BackupTests
         WriteCsv("Home.csv", Line(Work + "gone\a"))
         Using d As New Dialogs(), f = Open()
             f.StartOne_Bckp_Btn.PerformClick()
-            List(f).Items(0).Selected = True
+            Pick(f, 0)
             f.StartOne_Bckp_Btn.PerformClick()
             Assert.Equal({"Select Directory first!", Missing, NotSaved}, d.Seen)
         End Using
@@ -45,14 +45,14 @@ Public Class BackupTests
         Folder("bak")
         WriteCsv("Home.csv", Line(photos))
         Using d As New Dialogs(), f = Open()
-            List(f).Items(0).Selected = True
+            Pick(f, 0)
             f.Format_Cbx.Text = "-t7z"
             f.PauseOnOff_Mnu.PerformClick()
             Assert.Equal({".7z", "Pause On"}, {f.Format_Txt.Text, f.PauseOnOff_Mnu.Text})
             f.StartOne_Bckp_Btn.PerformClick()
             Assert.Equal({"@echo off", "7za.exe u -t7z """ + Work + "bak\photos.7z"" """ + photos + """ -mx9 -mtc=on", "pause"}, File.ReadAllLines(Dir + "startcmd.bat"))
             File.Delete(Dir + "startcmd.bat")
-            List(f).Items(0).Selected = True
+            Pick(f, 0)
             f.Format_Cbx.Text = "-tzip"
             f.PauseOnOff_Mnu.PerformClick()
             Assert.Equal({".zip", "Pause Off"}, {f.Format_Txt.Text, f.PauseOnOff_Mnu.Text})

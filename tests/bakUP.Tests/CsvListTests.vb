@@ -63,9 +63,7 @@ Public Class CsvListTests
         WriteCsv("Home.csv", Line(Work + "c"), Line(Work + "a"), Line(Work + "b"))
         Using d As New Dialogs("OK", "Yes"), f = Open()
             f.Del_Directory_Btn.PerformClick()
-            Dim row = List(f).Items(1)
-            row.Selected = True
-            row.Focused = True
+            Pick(f, 1)
             f.Del_Directory_Btn.PerformClick()
             Assert.Equal({"Select Directory first!", "Are you sure that you would like to delete directory ?" + vbNewLine + "[ " + Work + "b ]"}, d.Seen)
             Assert.Equal({Work + "a", Work + "c"}, Rows(f))

@@ -7,9 +7,7 @@ Public Class MenuTests
         WriteCsv("Home.csv", Line(Work + "data\photos", ".zip"))
         Using d As New Dialogs(), f = Open()
             f.Contents_Mnu.PerformClick()
-            Dim row = List(f).Items(0)
-            row.Selected = True
-            row.Focused = True
+            Pick(f, 0)
             f.Contents_Mnu.PerformClick()
             Assert.Equal({SelectFirst, "File " + Work + "bak\photos.zip Not exist, or storage disk not connected!"}, d.Seen)
         End Using
@@ -22,9 +20,7 @@ Public Class MenuTests
         Using d As New Dialogs(), f = Open()
             f.Opn_Select_Dir_Mnu.PerformClick()
             f.Opn_Bckp_Dir_Mnu.PerformClick()
-            Dim row = List(f).Items(0)
-            row.Selected = True
-            row.Focused = True
+            Pick(f, 0)
             f.Opn_Select_Dir_Mnu.PerformClick()
             f.Opn_Bckp_Dir_Mnu.PerformClick()
             Dim missing = "Directory not Exist, connect storage!"

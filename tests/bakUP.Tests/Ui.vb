@@ -98,6 +98,12 @@ Friend Module Ui
         Return form.Controls.OfType(Of ListView)().SingleOrDefault()
     End Function
 
+    ''' <summary>Selects and focuses a row, as a click on it does.</summary>
+    Public Sub Pick(form As Form, index As Integer)
+        List(form).Items(index).Selected = True
+        List(form).Items(index).Focused = True
+    End Sub
+
     Public Function Rows(form As Form) As String()
         Return List(form).Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
     End Function
