@@ -79,10 +79,7 @@ Friend Module Ui
 
     Public Sub Pump(Optional milliseconds As Integer = 400)
         Dim until = Date.Now.AddMilliseconds(milliseconds)
-        Do While Date.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
+        PumpUntil(Function() Date.Now >= until)
     End Sub
 
     Public Sub PumpUntil(done As Func(Of Boolean))
