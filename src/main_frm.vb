@@ -203,7 +203,7 @@ Public Class Main_Frm
 
     Private Sub StartOne_Bckp_Btn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles StartOne_Bckp_Btn.Click
         ' Start one backup selected
-        If backupList.SelectedItems.Count = 0 Then
+        If backupList Is Nothing OrElse backupList.SelectedItems.Count = 0 Then
             MsgBox("Select Directory first!", vbInformation + vbOKOnly)
             Exit Sub
         Else
@@ -279,9 +279,12 @@ Public Class Main_Frm
                     Dim proc = New System.Diagnostics.ProcessStartInfo      ' Start backup
                     proc.FileName = Dir_d + "startcmd.bat"
                     ' On the UI thread this blocks the form until 7za and the console close.
-                    System.Diagnostics.Process.Start(proc).WaitForExit()
+                    Dim bckpProc = System.Diagnostics.Process.Start(proc)
+                    bckpProc.WaitForExit()
 
                     File.Delete(Dir_d + "startcmd.bat")
+                    ' A failed 7za run ends in the Catch below, before the row is dated.
+                    If bckpProc.ExitCode <> 0 Then Throw New Exception("7za exit code " & bckpProc.ExitCode)
                     ' These cells change only in memory. They reach the CSV file when
                     ' BckpCompleted calls Save_Dir_Save.
                     backupList.Items(listINDEX).SubItems(4).Text = DateTime.Now()                                             ' Save date backup in Listview
@@ -299,6 +302,7 @@ Public Class Main_Frm
         Catch ex As Exception
             AlertERROR("Save_Directories", ex.Message)
             Log_Log("! Error -- Save_Directories -- Read error log")
+            VerifyBackupError = 1 ' flag backup error
         End Try
     End Sub
 

@@ -25,6 +25,10 @@ Public Class BackupTests
     <Fact>
     Public Sub StartBackupAsksForARowThenTriesTheSelectedRowEvenUnchecked()
         Clean()
+        Using d As New Dialogs(), f = Open()
+            f.StartOne_Bckp_Btn.PerformClick()
+            Assert.Equal({"Select Directory first!"}, d.Seen)
+        End Using
         WriteCsv("Home.csv", Line(Work + "gone\a"))
         Using d As New Dialogs(), f = Open()
             f.StartOne_Bckp_Btn.PerformClick()
@@ -58,6 +62,28 @@ Public Class BackupTests
             Assert.Equal({".zip", "Pause Off"}, {f.Format_Txt.Text, f.PauseOnOff_Mnu.Text})
             f.StartOne_Bckp_Btn.PerformClick()
             Assert.Equal({"7za.exe u -tzip """ + Work + "bak\photos.zip"" """ + photos + """ -mx9 -mtc=on", "exit"}, File.ReadAllLines(Dir + "startcmd.bat").Skip(1))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A shell script already in startcmd.bat stands in for a failing 7za: the batch lines are
+    ''' appended after its "exit 2", and here the shell runs it.
+    ''' </summary>
+    <Fact>
+    Public Sub AFailedArchiverRunIsReportedAndLeavesTheRowUndated()
+        Clean()
+        Dim photos = Folder("data\photos")
+        Folder("bak")
+        WriteCsv("Home.csv", Line(photos))
+        File.WriteAllText(Dir + "startcmd.bat", "#!/bin/sh" + vbLf + "exit 2" + vbLf)
+        Process.Start("chmod", "+x " + Dir + "startcmd.bat").WaitForExit()
+        Using d As New Dialogs(), f = Open()
+            Pick(f, 0)
+            f.StartOne_Bckp_Btn.PerformClick()
+            Assert.False(File.Exists(Dir + "startcmd.bat"))
+            Assert.Equal(NotSaved, d.Seen.Last())
+            Assert.Contains("7za exit code 2", ReadFile("errorFile.log"))
+            Assert.Equal("none", File.ReadAllText(Dir + "csvV2/Home.csv").Split("#"c)(4))
         End Using
     End Sub
 
