@@ -846,7 +846,7 @@ Public Class Main_Frm
             sw.Close()                                                          ' Close file
         Catch ex As Exception
             AlertERROR("Log_Log", ex.Message)
-            Log_Log("! Error -- Log_Log -- Read error log")
+            If Log_Msg <> "! Error -- Log_Log -- Read error log" Then Log_Log("! Error -- Log_Log -- Read error log")
         End Try
         Return Log_Msg
     End Function

@@ -73,6 +73,23 @@ Public Class CsvListTests
     End Sub
 
     <Fact>
+    Public Sub ALogThatCannotBeWrittenIsReportedWithoutEndlessRetriesAndTheDeleteGoesOn()
+        Clean()
+        Directory.CreateDirectory(Dir + "bakUP.log")
+        Try
+            WriteCsv("Home.csv", Line(Work + "a"), Line(Work + "b"))
+            Using d As New Dialogs("Yes"), f = Open()
+                Pick(f, 0)
+                f.Del_Directory_Btn.PerformClick()
+                Assert.Equal(2, ReadFile("errorFile.log").Split({"Error section [ Log_Log ]"}, StringSplitOptions.None).Length - 1)
+                Assert.Equal({Work + "b"}, File.ReadAllLines(Dir + "csvV2/Home.csv").Select(Function(l) l.Split("#"c)(0)))
+            End Using
+        Finally
+            Directory.Delete(Dir + "bakUP.log")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CheckAllAndUncheckAll()
         Clean()
         WriteCsv("Home.csv", Line(Work + "a"), Line(Work + "b"))
