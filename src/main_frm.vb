@@ -579,9 +579,8 @@ Public Class Main_Frm
 
             Dim sw As StreamWriter = File.AppendText(Dir_d + "startcmd.bat") ' Create file
             sw.WriteLine("@echo off")
-            ' The report name is relative, so it lands in the working directory, while it is read
-            ' back from Dir_d below; the two must match. ">>" appends, so a report left from an
-            ' earlier run would be extended.
+            ' The report name is relative, and the batch runs in the startup folder, where the
+            ' report is read back from Dir_d below. ">>" appends, so a report left from an earlier run would be extended.
             sw.WriteLine("echo ############################################ >> """ + folderName + ".txt""")
             sw.WriteLine("echo #                                          # >> """ + folderName + ".txt""")
             sw.WriteLine("echo #                  BakUP                   # >> """ + folderName + ".txt""")
@@ -599,6 +598,7 @@ Public Class Main_Frm
             ' CreateNoWindow takes effect only with UseShellExecute set to False.
             proc.UseShellExecute = False          ' Hide windows cmd
             proc.CreateNoWindow = True            ' Hide windows cmd
+            proc.WorkingDirectory = Application.StartupPath ' Dir_d without its last separator
             Process.Start(proc).WaitForExit()
 
             File.Delete(Dir_d + "startcmd.bat")
