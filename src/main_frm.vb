@@ -876,9 +876,10 @@ Public Class Main_Frm
     Private Async Sub VerifyUPDT(softName As String, annoncE As Integer)
         ' Download, comparison of update versions
         Try
-            Dim client = New HttpClient() ' new httpreq
-            Dim response = Await client.GetAsync(updtOnlineFile)
-            Dim resultString = Await response.Content.ReadAsStringAsync()
+            Dim resultString As String
+            Using client = New HttpClient(), response = Await client.GetAsync(updtOnlineFile) ' new httpreq
+                resultString = Await response.Content.ReadAsStringAsync()
+            End Using
             Dim verNumOnline As String = resultString
             ' The whole response body is compared with versionNow as text. Any other content,
             ' including a trailing newline or a lower number, triggers the prompt.
