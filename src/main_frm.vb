@@ -580,7 +580,8 @@ Public Class Main_Frm
             Dim sw As StreamWriter = File.AppendText(Dir_d + "startcmd.bat") ' Create file
             sw.WriteLine("@echo off")
             ' The report name is relative, and the batch runs in the startup folder, where the
-            ' report is read back from Dir_d below. ">>" appends, so a report left from an earlier run would be extended.
+            ' report is read back from Dir_d below. ">>" appends, so a report left from an
+            ' earlier run would be extended.
             sw.WriteLine("echo ############################################ >> """ + folderName + ".txt""")
             sw.WriteLine("echo #                                          # >> """ + folderName + ".txt""")
             sw.WriteLine("echo #                  BakUP                   # >> """ + folderName + ".txt""")
