@@ -10,7 +10,7 @@ Imports System.Reflection
 ''' </summary>
 Friend Module Ui
     ''' <summary>The program's folder for the tests, set into Dir_d: the test assembly's.</summary>
-    Public ReadOnly Dir As String = AppDomain.CurrentDomain.BaseDirectory
+    Public ReadOnly Dir As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) + "/"
     ''' <summary>Where the tests make the folders to back up.</summary>
     Public ReadOnly Work As String = Dir + "work/"
     Public ReadOnly Settings As bakUP.My.MySettings = bakUP.My.MySettings.Default
