@@ -43,10 +43,10 @@ Partial Class Main_Frm
         Me.Contents_Mnu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
         Me.Opn_Log_Mnu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.DeleteLoglog_Mnu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DeleteLog_Mnu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
         Me.Opn_Error_File_Mnu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.DeleteLog_Mnu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DeleteError_File_Mnu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator()
         Me.OpenCSVDir_Mnu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
@@ -213,7 +213,7 @@ Partial Class Main_Frm
         'Files_Mnu
         '
         Me.Files_Mnu.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.Files_Mnu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Opn_Select_Dir_Mnu, Me.Opn_Bckp_Dir_Mnu, Me.Contents_Mnu, Me.ToolStripSeparator4, Me.Opn_Log_Mnu, Me.DeleteLoglog_Mnu, Me.ToolStripSeparator5, Me.Opn_Error_File_Mnu, Me.DeleteLog_Mnu, Me.ToolStripSeparator6, Me.OpenCSVDir_Mnu})
+        Me.Files_Mnu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Opn_Select_Dir_Mnu, Me.Opn_Bckp_Dir_Mnu, Me.Contents_Mnu, Me.ToolStripSeparator4, Me.Opn_Log_Mnu, Me.DeleteLog_Mnu, Me.ToolStripSeparator5, Me.Opn_Error_File_Mnu, Me.DeleteError_File_Mnu, Me.ToolStripSeparator6, Me.OpenCSVDir_Mnu})
         Me.Files_Mnu.ForeColor = System.Drawing.Color.White
         Me.Files_Mnu.Image = CType(resources.GetObject("Files_Mnu.Image"), System.Drawing.Image)
         Me.Files_Mnu.ImageTransparentColor = System.Drawing.Color.Magenta
@@ -250,11 +250,11 @@ Partial Class Main_Frm
         Me.Opn_Log_Mnu.Size = New System.Drawing.Size(262, 22)
         Me.Opn_Log_Mnu.Text = "Open Log"
         '
-        'DeleteLoglog_Mnu
+        'DeleteLog_Mnu
         '
-        Me.DeleteLoglog_Mnu.Name = "DeleteLoglog_Mnu"
-        Me.DeleteLoglog_Mnu.Size = New System.Drawing.Size(262, 22)
-        Me.DeleteLoglog_Mnu.Text = "Delete Log"
+        Me.DeleteLog_Mnu.Name = "DeleteLog_Mnu"
+        Me.DeleteLog_Mnu.Size = New System.Drawing.Size(262, 22)
+        Me.DeleteLog_Mnu.Text = "Delete Log"
         '
         'ToolStripSeparator5
         '
@@ -267,11 +267,11 @@ Partial Class Main_Frm
         Me.Opn_Error_File_Mnu.Size = New System.Drawing.Size(262, 22)
         Me.Opn_Error_File_Mnu.Text = "Open Error log"
         '
-        'DeleteLog_Mnu
+        'DeleteError_File_Mnu
         '
-        Me.DeleteLog_Mnu.Name = "DeleteLog_Mnu"
-        Me.DeleteLog_Mnu.Size = New System.Drawing.Size(262, 22)
-        Me.DeleteLog_Mnu.Text = "Delete error Log"
+        Me.DeleteError_File_Mnu.Name = "DeleteError_File_Mnu"
+        Me.DeleteError_File_Mnu.Size = New System.Drawing.Size(262, 22)
+        Me.DeleteError_File_Mnu.Text = "Delete error Log"
         '
         'ToolStripSeparator6
         '
@@ -483,8 +483,8 @@ Partial Class Main_Frm
     Friend WithEvents About_Mnu As System.Windows.Forms.ToolStripDropDownButton
     Friend WithEvents Norlator_Mnu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Btn_Pnl As System.Windows.Forms.Panel
+    Friend WithEvents DeleteError_File_Mnu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DeleteLog_Mnu As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DeleteLoglog_Mnu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents DirectorySave_Lbl As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents StartOne_Bckp_Btn As System.Windows.Forms.Button

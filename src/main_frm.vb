@@ -521,7 +521,7 @@ Public Class Main_Frm
         End Try
     End Sub
 
-    Private Sub DeleteLog_Mnu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteLoglog_Mnu.Click, DeleteLog_Mnu.Click
+    Private Sub DeleteLog_Mnu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteLog_Mnu.Click, DeleteError_File_Mnu.Click
         'Delete log file
         Try
             Dim message As String = "Are you sure that you would like to delete log?"
@@ -529,9 +529,9 @@ Public Class Main_Frm
             Dim result = MessageBox.Show(message, caption, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
             If result = DialogResult.Yes Then
-                ' DeleteLoglog_Mnu removes the activity log bakUP.log, and DeleteLog_Mnu removes
-                ' errorFile.log.
-                If sender.Name = "DeleteLoglog_Mnu" Then
+                ' DeleteLog_Mnu removes the activity log bakUP.log, and DeleteError_File_Mnu
+                ' removes errorFile.log.
+                If sender.Name = "DeleteLog_Mnu" Then
                     If File.Exists(Dir_d + "bakUP.log") Then
                         File.Delete(Dir_d + "bakUP.log")
                     Else
@@ -539,7 +539,7 @@ Public Class Main_Frm
                     End If
                 End If
 
-                If sender.Name = "DeleteLog_Mnu" Then
+                If sender.Name = "DeleteError_File_Mnu" Then
                     If File.Exists(Dir_d + "errorFile.log") Then
                         File.Delete(Dir_d + "errorFile.log")
                     Else

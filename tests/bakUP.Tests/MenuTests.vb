@@ -44,11 +44,11 @@ Public Class MenuTests
         Using d As New Dialogs("Yes", "Yes", "Yes"), f = Open()
             File.WriteAllText(Dir + "bakUP.log", "log")
             File.WriteAllText(Dir + "errorFile.log", "error")
-            f.DeleteLoglog_Mnu.PerformClick()
-            Assert.Equal({False, True}, {File.Exists(Dir + "bakUP.log"), File.Exists(Dir + "errorFile.log")})
             f.DeleteLog_Mnu.PerformClick()
+            Assert.Equal({False, True}, {File.Exists(Dir + "bakUP.log"), File.Exists(Dir + "errorFile.log")})
+            f.DeleteError_File_Mnu.PerformClick()
             Assert.False(File.Exists(Dir + "errorFile.log"))
-            f.DeleteLoglog_Mnu.PerformClick()
+            f.DeleteLog_Mnu.PerformClick()
             Assert.Equal("No log file!", d.Seen.Last())
         End Using
     End Sub
