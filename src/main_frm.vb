@@ -45,8 +45,8 @@ Public Class Main_Frm
     Public Delegate Sub Log_Write(ByVal Log_Msg As String)
     Public Delegate Sub Save_Dir(ByVal listINDEX As Integer)
     Public Delegate Sub Sel_Lst(ByVal selectIndex As Integer)
-    Public Delegate Sub Size_Dir(ByVal listINDEX As Integer, ByVal dirINDEX As String)
-    Public Delegate Sub Size_File(ByVal listINDEX As Integer, ByVal dirINDEX As String)
+    Public Delegate Sub Size_Dir(ByVal listINDEX As Integer, ByVal dirPath As String)
+    Public Delegate Sub Size_File(ByVal listINDEX As Integer, ByVal filePath As String)
 #End Region
 
 #Region "MAIN FORM"
@@ -337,17 +337,17 @@ Public Class Main_Frm
         End Try
     End Sub
 
-    Private Sub SizeDirValue(ByVal listINDEX As Integer, ByVal dirINDEX As String)
+    Private Sub SizeDirValue(ByVal listINDEX As Integer, ByVal dirPath As String)
         ' Calculate size directory save backup
-        Dim diPath As String = dirINDEX
+        Dim diPath As String = dirPath
         Dim di As DirectoryInfo = New DirectoryInfo(diPath)
         Dim l As Long = DirSize(di)
         backupList.Items(listINDEX).SubItems(5).Text = GetSizeName(Long.Parse(l))
     End Sub
 
-    Private Sub SizeFileValue(ByVal listINDEX As Integer, ByVal dirINDEX As String)
+    Private Sub SizeFileValue(ByVal listINDEX As Integer, ByVal filePath As String)
         ' Calculate size file backup
-        Dim fi As New FileInfo(dirINDEX)
+        Dim fi As New FileInfo(filePath)
         Dim sSize As String
         sSize = fi.Length.ToString()
 
@@ -970,7 +970,7 @@ Public Class Main_Frm
     ''' Appends a dated block to errorFile.log, then offers to open it. Returns the section name
     ''' unchanged.
     ''' </summary>
-    Public Function AlertERROR(numERROR As String, NotifERROR As String) As String
+    Public Function AlertERROR(sectionERROR As String, NotifERROR As String) As String
 
         Dim mmessage As String = "Error! The program will continue." + vbNewLine + "Open, error log file?" + vbNewLine + "[" + Dir_d + "errorFile.log]"
         Dim caption As String = "bakUP - Error -"
@@ -980,7 +980,7 @@ Public Class Main_Frm
         sw.WriteLine()
         sw.Write("Date: [ " & DateTime.Now & " ] " + "| bakUP - Main_Frm")
         sw.WriteLine()
-        sw.Write("Error section [ " + numERROR + " ]")
+        sw.Write("Error section [ " + sectionERROR + " ]")
         sw.WriteLine()
         sw.Write("Error message:" + vbNewLine + NotifERROR)
         sw.WriteLine()
@@ -991,7 +991,7 @@ Public Class Main_Frm
         If result = DialogResult.Yes Then
             Process.Start(Dir_d + "errorFile.log")
         End If
-        Return numERROR
+        Return sectionERROR
     End Function
 #End Region
 
