@@ -339,19 +339,16 @@ Public Class Main_Frm
 
     Private Sub SizeDirValue(ByVal listINDEX As Integer, ByVal dirPath As String)
         ' Calculate size directory save backup
-        Dim diPath As String = dirPath
-        Dim di As DirectoryInfo = New DirectoryInfo(diPath)
+        Dim di As DirectoryInfo = New DirectoryInfo(dirPath)
         Dim l As Long = DirSize(di)
-        backupList.Items(listINDEX).SubItems(5).Text = GetSizeName(Long.Parse(l))
+        backupList.Items(listINDEX).SubItems(5).Text = GetSizeName(l)
     End Sub
 
     Private Sub SizeFileValue(ByVal listINDEX As Integer, ByVal filePath As String)
         ' Calculate size file backup
         Dim fi As New FileInfo(filePath)
-        Dim sSize As String
-        sSize = fi.Length.ToString()
 
-        backupList.Items(listINDEX).SubItems(6).Text = GetSizeName(Long.Parse(sSize))
+        backupList.Items(listINDEX).SubItems(6).Text = GetSizeName(fi.Length)
     End Sub
 
 #End Region
@@ -681,7 +678,7 @@ Public Class Main_Frm
         Dim mcaption As String = "BackUP"
         Dim mmessage As String = "BackUP use 7zip by Igor Pavlov for compression, more informations https://www.7-zip.org/"
         Dim mButtons As MessageBoxButtons = MessageBoxButtons.OK
-        Dim mResult As DialogResult = MessageBox.Show(mmessage, mcaption, mButtons, MessageBoxIcon.Information)
+        MessageBox.Show(mmessage, mcaption, mButtons, MessageBoxIcon.Information)
     End Sub
 #End Region
 
@@ -814,13 +811,12 @@ Public Class Main_Frm
                 Return String.Empty
             Else
                 Dim tabTailles As String() = {"octets", "Ko", "Mo", "Go", "To"}
-                Dim dTaille As Double = Convert.ToDouble(lValue)
+                Dim dTaille As Double = lValue
                 Dim index As Integer = tabTailles.GetLowerBound(0)
                 ' Divides while strictly above 1024: 1024 stays "1024 octets", 1536 gives "1.5
                 ' Ko", and 5000000 gives "4.768 Mo". The unit table ends at "To", so inputs are
                 ' expected below 1024^5 bytes.
                 While dTaille > 1024
-                    Dim taille As Long = Convert.ToInt64(dTaille)
                     dTaille = dTaille / 1024
                     index += 1
                 End While
@@ -877,11 +873,10 @@ Public Class Main_Frm
     Private Async Sub VerifyUPDT(softName As String, annoncE As Integer)
         ' Download, comparison of update versions
         Try
-            Dim resultString As String
+            Dim verNumOnline As String
             Using client = New HttpClient(), response = Await client.GetAsync(updtOnlineFile) ' new httpreq
-                resultString = Await response.Content.ReadAsStringAsync()
+                verNumOnline = Await response.Content.ReadAsStringAsync()
             End Using
-            Dim verNumOnline As String = resultString
             ' The whole response body is compared with versionNow as text. Any other content,
             ' including a trailing newline or a lower number, triggers the prompt.
             If Not (versionNow = verNumOnline) Then
